@@ -316,9 +316,9 @@ Public Class formMandel
                               "Click on RESET and try again", "Files",
                 MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Else
-                ' Keeps the folder with its trailing backslash, so file names can be appended to
+                ' Keeps the folder with its trailing separator, so file names can be appended to
                 ' it directly, as the animation does.
-                TxtFilePath.Text = filein.Substring(0, LastOccurence(filein, "\"c) + 1)
+                TxtFilePath.Text = filein.Substring(0, LastOccurence(filein, IO.Path.DirectorySeparatorChar) + 1)
                 txtOptions.Text = filetype
                 img = pbPlot.Image
             End If
@@ -337,7 +337,7 @@ Public Class formMandel
                 MessageBox.Show(ex.Message)
                 Exit Sub
             End Try
-            TxtFilePath.Text = fileout.Substring(0, LastOccurence(fileout, "\"c) + 1)
+            TxtFilePath.Text = fileout.Substring(0, LastOccurence(fileout, IO.Path.DirectorySeparatorChar) + 1)
         End If
     End Sub
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles butClear.Click
