@@ -620,6 +620,36 @@ Public Class formMandel
         pen1 = New Pen(Color.Gray, 2)
         mypbSq.DrawRectangle(pen1, selsquare)
     End Sub
+    ''' <summary>
+    ''' Ends a zoom: the dragged square, from TxtMouse1 and TxtMouse2 to TxtMouse3 and TxtMouse4,
+    ''' becomes the new region, and the picture of the current kind is drawn over it.
+    ''' </summary>
+    Public Sub pbPlot_MouseUp(sender As Object, e As MouseEventArgs)
+        If zooming = False Then Exit Sub
+        If mouseisdown = False Then Exit Sub
+        Dim newXmin, newXmax, newYmin As Single
+
+        ' FnXY reads the boxes, so all three are found before any box changes.
+        newXmin = FnXY(Val(TxtMouse1.Text), Val(TxtMouse2.Text), 1)
+        newYmin = FnXY(Val(TxtMouse1.Text), Val(TxtMouse2.Text), 2)
+        newXmax = FnXY(Val(TxtMouse3.Text), Val(TxtMouse4.Text), 1)
+        ' Ymax follows through the TextChanged handlers.
+        Combo_Xmin.Text = FnAddZero(Str(Math.Round(newXmin, 6)))
+        Combo_Xmax.Text = FnAddZero(Str(Math.Round(newXmax, 6)))
+        Combo_Ymin.Text = FnAddZero(Str(Math.Round(newYmin, 6)))
+        zooming = False
+        mouseisdown = False
+
+        If txtOptions.Text = "man" Or txtOptions.Text = "att" Then
+            PlotGraph(txtOptions.Text)
+        ElseIf txtOptions.Text = "jul" Then
+            drawjulia(Val(Combo_Xmin.Text), Val(Combo_Xmax.Text),
+                       Val(Combo_Ymin.Text), Val(Combo_Ymax.Text))
+        End If
+        ' The drawings clear this flag, so it is set after them: JULIA and a click on the picture
+        ' then keep c for the enlarged view.
+        enlarged = True
+    End Sub
     Private Sub but_Animate_Click(sender As Object, e As EventArgs) Handles butAnimate.Click
         Dim img As Image = pbPlot.Image
         Dim gr As Graphics = Graphics.FromImage(img)
