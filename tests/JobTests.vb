@@ -8,14 +8,14 @@ Imports mandel_plus
 ''' </summary>
 Public Class JobTests
 
-    Private Shared Function Shown() As formMandel
+    Friend Shared Function Shown() As formMandel
         Dim form As New formMandel()
         form.Show()
         form.Combo_Iters.Text = "10"
         Return form
     End Function
 
-    Private Shared Function Pixel(form As formMandel, x As Integer, y As Integer) As Integer
+    Friend Shared Function Pixel(form As formMandel, x As Integer, y As Integer) As Integer
         Return CType(form.pbPlot.Image, Bitmap).GetPixel(x, y).ToArgb()
     End Function
 
@@ -33,6 +33,15 @@ Public Class JobTests
         Dim folder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
         Directory.CreateDirectory(folder)
         Return folder
+    End Function
+
+    ''' <summary>Saves a small picture under the given name in a new folder, and returns its path.</summary>
+    Friend Shared Function SavedPicture(name As String, Optional folder As String = Nothing) As String
+        Dim file = Path.Combine(If(folder, NewFolder()), name)
+        Using picture As New Bitmap(4, 4)
+            picture.Save(file, Imaging.ImageFormat.Bmp)
+        End Using
+        Return file
     End Function
 
     <Fact>
@@ -158,9 +167,7 @@ Public Class JobTests
     Public Sub Animation_ShowsTheFramesBackAndForthUntilAbort()
         Dim folder = NewFolder()
         For Each frame In {"man8.00", "man9.00", "man10.0"}
-            Using picture As New Bitmap(4, 4)
-                picture.Save(Path.Combine(folder, frame & ".bmp"), Imaging.ImageFormat.Bmp)
-            End Using
+            SavedPicture(frame & ".bmp", folder)
         Next
         Using form = Shown(), dialogs As New Dialogs()
             Dim shown As New List(Of String)

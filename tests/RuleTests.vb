@@ -1,4 +1,3 @@
-Imports System.IO
 Imports mandel_plus
 
 ''' <summary>
@@ -45,14 +44,13 @@ Public Class RuleTests
     <Fact>
     Public Sub XCheck_StopsADrawingWhenXminIsNotBelowXmax()
         Const caution = "Re-enter X values" & vbNewLine & "(Xmax must be GREATER than Xmin)"
-        Using form As New formMandel(), dialogs As New Dialogs()
-            form.Show()
+        Using form = JobTests.Shown(), dialogs As New Dialogs()
             form.Combo_Xmin.Text = "1"
             form.Combo_Xmax.Text = "0.5"
             form.butStart.PerformClick()
             Assert.Equal({caution}, dialogs.Said)
             Assert.True(form.butStart.Enabled)
-            Assert.Equal(Color.Gray.ToArgb(), CType(form.pbPlot.Image, Bitmap).GetPixel(0, 0).ToArgb())
+            Assert.Equal(Color.Gray.ToArgb(), JobTests.Pixel(form, 0, 0))
 
             form.butJulia.PerformClick()
             form.pbPlot_MouseClick(form.pbPlot, New MouseEventArgs(MouseButtons.Left, 1, 500, 500, 0))
@@ -63,13 +61,8 @@ Public Class RuleTests
 
     <Fact>
     Public Sub Open_RefusesANameWithoutAKind()
-        Dim file = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName(), "pic2.00.bmp")
-        Directory.CreateDirectory(Path.GetDirectoryName(file))
-        Using picture As New Bitmap(4, 4)
-            picture.Save(file, Imaging.ImageFormat.Bmp)
-        End Using
-        Using form As New formMandel(), dialogs As New Dialogs("Open")
-            form.Show()
+        Dim file = JobTests.SavedPicture("pic2.00.bmp")
+        Using form = JobTests.Shown(), dialogs As New Dialogs("Open")
             form.OpenFD.FileName = file
             form.butOpen.PerformClick()
             Assert.StartsWith("Not a usable file.", dialogs.Said.Last())
@@ -80,8 +73,7 @@ Public Class RuleTests
 
     <Fact>
     Public Sub Orbit_SaysDoneWhenTheSequenceStays()
-        Using form As New formMandel(), dialogs As New Dialogs("OK", "Yes")
-            form.Show()
+        Using form = JobTests.Shown(), dialogs As New Dialogs("OK", "Yes")
             form.Combo_Iters.Text = "2"
             form.butOrbit.PerformClick()
             form.pbPlot_MouseClick(form.pbPlot, New MouseEventArgs(MouseButtons.Left, 1, 469, 400, 0))
