@@ -292,7 +292,6 @@ Public Class formMandel
     End Sub
 
     Public Sub butOpen_Click(sender As Object, e As EventArgs) Handles butOpen.Click
-        Dim img As Image
         ClearLabels()
 
         OpenFD.InitialDirectory = TxtFilePath.Text

@@ -144,10 +144,15 @@ Public Class JobTests
 
     <Fact>
     Public Sub Clear_GreysThePicture()
-        Using form = Shown()
+        Using form = Shown(), dialogs As New Dialogs("Open")
             form.butReset.PerformClick()
             form.butClear.PerformClick()
             Assert.Equal(Color.Gray.ToArgb(), Pixel(form, 625, 100))
+            ' An opened picture is the one cleared.
+            form.OpenFD.FileName = SavedPicture("man2.00.bmp")
+            form.butOpen.PerformClick()
+            form.butClear.PerformClick()
+            Assert.Equal(Color.Gray.ToArgb(), Pixel(form, 0, 0))
         End Using
     End Sub
 
