@@ -713,7 +713,11 @@ Public Class formMandel
             ' The n shown is the name after its "man" prefix, e.g. "man1.95" gives "1.95".
             Combo_Nn.Text = filename(NowIndex).Substring(3)
             Dim filein As String = fromfile & filename(NowIndex) & ".bmp"
+            Dim lastframe As Image = pbPlot.Image
             pbPlot.Image = Image.FromFile(filein)
+            ' Frees each frame once the next one shows; the picture from before the animation and
+            ' the one kept in the form's img stay.
+            If lastframe IsNot img And lastframe IsNot Me.img Then lastframe.Dispose()
             NowIndex = NowIndex + inc
             ' Bounces between frames 1 and 37: 36 + 1 = 37 flips inc to -1, and the next frame is
             ' 36. filename(0) is never shown.

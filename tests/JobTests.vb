@@ -176,17 +176,22 @@ Public Class JobTests
         Next
         Using form = Shown(), dialogs As New Dialogs()
             Dim shown As New List(Of String)
+            Dim pictures As New List(Of Image)
             form.TxtFilePath.Text = folder & "/"
             form.TxtAnim1.Text = "36"
             ' Frame 36 is man9.00; ABORT is clicked once it shows for the second time.
             AddHandler form.Combo_Nn.TextChanged,
                 Sub()
                     shown.Add(form.Combo_Nn.Text)
+                    pictures.Add(form.pbPlot.Image)
                     If shown.Count = 3 Then ClickLater(form.butAbort, 1)
                 End Sub
             form.butAnimate.PerformClick()
             Assert.Equal({"9.00", "10.0", "9.00"}, shown.Take(3))
             Assert.Equal(New Size(4, 4), form.pbPlot.Image.Size)
+            ' The first frame has been freed once the next one showed; the picture from before stays.
+            Assert.Throws(Of ArgumentException)(Function() pictures(1).Width)
+            Assert.Equal(1000, pictures(0).Width)
         End Using
     End Sub
 
