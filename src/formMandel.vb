@@ -491,10 +491,10 @@ Public Class formMandel
 
             x0 = value_x
             y0 = value_y
-            ' Polar form of the start point. Acos gives 0 to pi, and the sign of y0 extends the
-            ' angle to -pi to pi.
+            ' Polar form of the start point. Atan2 of |y0| and x0 gives 0 to pi, also at the origin,
+            ' and the sign of y0 extends the angle to -pi to pi.
             r0 = Math.Sqrt(x0 * x0 + y0 * y0)
-            ang = Math.Acos(x0 / r0)
+            ang = Math.Atan2(Math.Abs(y0), x0)
             If y0 < 0 Then
                 ang = -ang
             End If

@@ -33,7 +33,7 @@ Module Module_fns_subs
             x = c1 ' Copy c1 to moving point x
             y = c2 ' Copy c2 to moving point y
             r = Math.Sqrt(x * x + y * y) ' r = mod(x +iy)
-            t = Math.Acos(x / r) ' t = arg(x +iy))   
+            t = Math.Atan2(Math.Abs(y), x) ' t = arg(x +iy))   
             If y < 0 Then t = -t
 
             ' The point escapes once its modulus reaches 2, which is the same test as x² + y²
@@ -87,7 +87,7 @@ Module Module_fns_subs
         ' Here the start point is (Xx, Yy) and c is fixed, unlike MandelColour. Xx and Yy are
         ' ByVal, so the caller's values stay unchanged.
         R = Math.Sqrt(Xx * Xx + Yy * Yy)
-        T = Math.Acos(Xx / R)
+        T = Math.Atan2(Math.Abs(Yy), Xx)
         If Yy < 0 Then T = -T
 
         Do While ((Xx * Xx + Yy * Yy < 4) And count < iters)
@@ -145,7 +145,7 @@ Module Module_fns_subs
         x = c1
         y = c2
         r = Math.Sqrt(x * x + y * y)
-        t = Math.Acos(x / r)
+        t = Math.Atan2(Math.Abs(y), x)
         If y < 0 Then t = -t
 
         Do While ((x * x + y * y < 4) And count < iters)
@@ -203,9 +203,10 @@ Module Module_fns_subs
         x = rrr * Math.Cos(ttt) + cc1
         y = rrr * Math.Sin(ttt) + cc2
         rrr = Math.Sqrt(x * x + y * y)
-        ' Acos gives 0..pi, and negating it for y < 0 puts the angle in -pi..pi. For example, (0,
-        ' -1) gives -pi/2.
-        ttt = Math.Acos(x / rrr)
+        ' Atan2 of |y| and x gives 0..pi, also at and near the origin, where x / rrr would be 0 / 0
+        ' or past 1. Negating it for y < 0 puts the angle in -pi..pi. For example, (0, -1) gives
+        ' -pi/2.
+        ttt = Math.Atan2(Math.Abs(y), x)
         If y < 0 Then ttt = -ttt
         Select Case qqq
             Case 1

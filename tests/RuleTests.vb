@@ -73,10 +73,15 @@ Public Class RuleTests
 
     <Fact>
     Public Sub Orbit_SaysDoneWhenTheSequenceStays()
-        Using form = JobTests.Shown(), dialogs As New Dialogs("OK", "Yes")
+        Using form = JobTests.Shown(), dialogs As New Dialogs("OK", "Yes", "OK", "OK", "No")
             form.Combo_Iters.Text = "2"
             form.butOrbit.PerformClick()
             form.pbPlot_MouseClick(form.pbPlot, New MouseEventArgs(MouseButtons.Left, 1, 469, 400, 0))
+            Assert.Equal("Done!", dialogs.Said.Last())
+            ' c = 0, at the origin, stays at 0.
+            form.butOrbit.PerformClick()
+            form.pbPlot_MouseClick(form.pbPlot, New MouseEventArgs(MouseButtons.Left, 1, 625, 500, 0))
+            Assert.Equal(6, dialogs.Said.Count)
             Assert.Equal("Done!", dialogs.Said.Last())
         End Using
     End Sub
