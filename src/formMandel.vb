@@ -300,7 +300,8 @@ Public Class formMandel
         Else
             Dim filein As String = OpenFD.FileName
             Try
-                pbPlot.Image = Image.FromFile(filein)
+                ' Read through memory, so the file is not held open and can be saved over.
+                pbPlot.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(filein)))
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
                 Exit Sub
@@ -324,7 +325,7 @@ Public Class formMandel
         End If
     End Sub
     Private Sub Button1_Click_2(sender As Object, e As EventArgs) Handles butSave.Click
-        OpenFD.InitialDirectory = TxtFilePath.Text
+        SaveFD.InitialDirectory = TxtFilePath.Text
         If SaveFD.ShowDialog = DialogResult.Cancel Then
             TestBox1.Text = "cancelled"
             Exit Sub
@@ -417,7 +418,7 @@ Public Class formMandel
         pbPlot.Image = img
     End Sub
     Private Sub ComboBox1_SelectedIndexChanged_1(sender As Object, e As EventArgs) Handles Combo_Nn.SelectedIndexChanged
-        Dim n As Short
+        Dim n As Single
         n = Val(Combo_Nn.Text)
         MessageBox.Show("Nn = " & Str(n))
     End Sub
