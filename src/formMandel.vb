@@ -197,7 +197,8 @@ Public Class formMandel
             End If
             Ymin = Val(Combo_Ymin.Text)
             Ymax = Val(Combo_Ymax.Text)
-            ' A value above 32767 overflows Short, and the Catch below then ends the plot.
+            ' A value above 32767 overflows Short, and the Catch below then shows the error and ends
+            ' the plot.
             N_iters = Val(Combo_Iters.Text)
 
             ' About 1000 steps each way, one per pixel.
@@ -209,10 +210,12 @@ Public Class formMandel
                     Pg_y = FnPlot(X, Y, 2)
                     If choice = "man" Then
                         col = MandelColour(n, X, Y, N_iters)
+                        myPen.Dispose()
                         myPen = New Pen(col, 1)
                     End If
                     If choice = "att" Then
                         col = AttractColour(n, X, Y, Xmax, Xmin, N_iters)
+                        myPen.Dispose()
                         myPen = New Pen(col, 1)
                     End If
                     ' Each point is drawn twice: into the image so it lasts and can be saved, and
@@ -231,6 +234,7 @@ Public Class formMandel
                 Next
             Next
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
             butsEnable()
             Exit Sub
         End Try
@@ -273,6 +277,7 @@ Public Class formMandel
                 myPen = New Pen(myCol, 1)
                 gr.DrawLine(myPen, Pg_x, Pg_y, Pg_x, Pg_y + 1)
                 mandeldot.DrawLine(myPen, Pg_x, Pg_y, Pg_x, Pg_y + 1)
+                myPen.Dispose()
                 My.Application.DoEvents()
                 If aborted = True Then
                     aborted = False
@@ -524,6 +529,7 @@ Public Class formMandel
                 r0 = tmp_x
                 ang = tmp_y
                 selsquare = New Rectangle(FnPlot(x_pic, y_pic, 1) - 2, FnPlot(x_pic, y_pic, 2) - 2, 5, 5)
+                mypbScr.Dispose()
                 mypbScr = pbPlot.CreateGraphics()
                 'Draw on screen
                 If lines Then
