@@ -32,7 +32,7 @@ Public Class formMandel
         AddHandler pbPlot.MouseUp, AddressOf pbPlot_MouseUp
     End Sub
 
-    Public Sub form_mandel_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Public Sub formMandel_Load(sender As Object, e As EventArgs) Handles Me.Load
         img = pbPlot.Image
     End Sub
 
@@ -329,7 +329,7 @@ Public Class formMandel
             End If
         End If
     End Sub
-    Private Sub Button1_Click_2(sender As Object, e As EventArgs) Handles butSave.Click
+    Private Sub butSave_Click(sender As Object, e As EventArgs) Handles butSave.Click
         SaveFD.InitialDirectory = TxtFilePath.Text
         If SaveFD.ShowDialog = DialogResult.Cancel Then
             TestBox1.Text = "cancelled"
@@ -345,10 +345,10 @@ Public Class formMandel
             TxtFilePath.Text = fileout.Substring(0, LastOccurence(fileout, IO.Path.DirectorySeparatorChar) + 1)
         End If
     End Sub
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles butClear.Click
+    Private Sub butClear_Click(sender As Object, e As EventArgs) Handles butClear.Click
         ClearScreen()
     End Sub
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles butStart.Click
+    Private Sub butStart_Click(sender As Object, e As EventArgs) Handles butStart.Click
         txtOptions.Text = "man"
         PlotGraph("man")
         ClearLabels()
@@ -422,7 +422,7 @@ Public Class formMandel
         combo_c2.Text = "waiting"
         pbPlot.Image = img
     End Sub
-    Private Sub ComboBox1_SelectedIndexChanged_1(sender As Object, e As EventArgs) Handles Combo_Nn.SelectedIndexChanged
+    Private Sub Combo_Nn_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Combo_Nn.SelectedIndexChanged
         Dim n As Single
         n = Val(Combo_Nn.Text)
         MessageBox.Show("Nn = " & Str(n))
@@ -765,7 +765,7 @@ Public Class formMandel
         myGr.DrawEllipse(myPenAx, 0 + 0, -125 + 0 * 0, 1250, 1250)
         myGrEn.DrawEllipse(myPenAx, 0 + 0, -125 + 0 * 0, 1250, 1250)
     End Sub
-    Private Sub butResetAn_Click(sender As Object, e As EventArgs) Handles butReset.Click
+    Private Sub butReset_Click(sender As Object, e As EventArgs) Handles butReset.Click
         ClearScreen()
         drawaxes()
         txtOptions.Text = "none"
@@ -797,7 +797,7 @@ Public Class formMandel
         Combo_Ymax.Text = FnAddZero(Str(Math.Round((ymax), 6)))
         AxesUpdate()
     End Sub
-    Private Sub Button1_Click_1(sender As Object, e As EventArgs) Handles but_help.Click
+    Private Sub but_help_Click(sender As Object, e As EventArgs) Handles but_help.Click
         Form2.Show()
     End Sub
     ''' <summary>
