@@ -98,11 +98,11 @@ Public Class formMandel
         but_help.Enabled = True
     End Sub
     ''' <summary>
-    ''' Maps a plane coordinate to a pixel, with qq 1 for x and 2 for y; any other qq falls through
-    ''' with no value. For x from -2 to 1.2, X = 0 gives (0 + 2) / 3.2 * 1000 = 625. Pixel y grows
-    ''' downward, so Ymin lands on the top row.
+    ''' Maps a plane coordinate to a pixel, with axis 1 for x and 2 for y; any other axis falls
+    ''' through with no value. For x from -2 to 1.2, X = 0 gives (0 + 2) / 3.2 * 1000 = 625. Pixel y
+    ''' grows downward, so Ymin lands on the top row.
     ''' </summary>
-    Private Function FnPlot(ByVal X As Single, ByVal Y As Single, ByVal qq As Short)
+    Private Function FnPlot(ByVal X As Single, ByVal Y As Single, ByVal axis As Short)
         Dim xmin, xmax, ymin, ymax, Pg_x, Pg_y As Single
 
         xmax = Val(Combo_Xmax.Text)
@@ -110,7 +110,7 @@ Public Class formMandel
         ymax = Val(Combo_Ymax.Text)
         ymin = Val(Combo_Ymin.Text)
 
-        Select Case qq
+        Select Case axis
             Case 1
                 Pg_x = (X - xmin) / (xmax - xmin) * 1000
                 Return Pg_x
@@ -123,7 +123,7 @@ Public Class formMandel
     ''' <summary>
     ''' Inverse of FnPlot: with the default range, pixel x 625 gives -2 + 625 * 3.2 / 1000 = 0.
     ''' </summary>
-    Private Function FnXY(ByVal X As Single, ByVal Y As Single, ByVal qq As Short)
+    Private Function FnXY(ByVal X As Single, ByVal Y As Single, ByVal axis As Short)
         Dim xmin, xmax, ymin, ymax, val_x, val_y As Single
 
         xmax = Val(Combo_Xmax.Text)
@@ -131,7 +131,7 @@ Public Class formMandel
         ymax = Val(Combo_Ymax.Text)
         ymin = Val(Combo_Ymin.Text)
 
-        Select Case qq
+        Select Case axis
             Case 1
                 val_x = xmin + X * (xmax - xmin) / 1000
                 Return val_x
@@ -258,12 +258,12 @@ Public Class formMandel
         Dim n As Single
         Dim N_iters As Short
         Dim Pg_x, Pg_y As Single
-        Dim pg_cx1, pg_cx2 As Single
+        Dim c1, c2 As Single
         Dim myCol As Color
         Dim myPen As Pen
         n = Val(Combo_Nn.Text)
-        pg_cx1 = Val(combo_c1.Text)
-        pg_cx2 = Val(combo_c2.Text)
+        c1 = Val(combo_c1.Text)
+        c2 = Val(combo_c2.Text)
         N_iters = Val(Combo_Iters.Text)
         enlarged = False
 
@@ -273,7 +273,7 @@ Public Class formMandel
                 'Convert to video coords first
                 Pg_x = FnPlot(X, Y, 1)
                 Pg_y = FnPlot(X, Y, 2)
-                myCol = JuliaColour(n, X, Y, pg_cx1, pg_cx2, N_iters)
+                myCol = JuliaColour(n, X, Y, c1, c2, N_iters)
                 myPen = New Pen(myCol, 1)
                 gr.DrawLine(myPen, Pg_x, Pg_y, Pg_x, Pg_y + 1)
                 mandeldot.DrawLine(myPen, Pg_x, Pg_y, Pg_x, Pg_y + 1)
@@ -487,8 +487,8 @@ Public Class formMandel
             Dim x0, y0, r0, ang As Single
             Dim x_pic As Single = 0
             Dim y_pic As Single = 0
-            Dim tmp_x As Single = 0
-            Dim tmp_y As Single = 0
+            Dim r_next As Single = 0
+            Dim ang_next As Single = 0
             If decision = MsgBoxResult.Yes Then
                 lines = True
             Else
@@ -524,10 +524,10 @@ Public Class formMandel
                 ' after the last call.
                 x_pic = FindNext(r0, ang, value_x, value_y, n, 1)
                 y_pic = FindNext(r0, ang, value_x, value_y, n, 2)
-                tmp_x = FindNext(r0, ang, value_x, value_y, n, 3)
-                tmp_y = FindNext(r0, ang, value_x, value_y, n, 4)
-                r0 = tmp_x
-                ang = tmp_y
+                r_next = FindNext(r0, ang, value_x, value_y, n, 3)
+                ang_next = FindNext(r0, ang, value_x, value_y, n, 4)
+                r0 = r_next
+                ang = ang_next
                 selsquare = New Rectangle(FnPlot(x_pic, y_pic, 1) - 2, FnPlot(x_pic, y_pic, 2) - 2, 5, 5)
                 mypbScr.Dispose()
                 mypbScr = pbPlot.CreateGraphics()

@@ -191,47 +191,48 @@ Module Module_fns_subs
     End Function
 
     ''' <summary>
-    ''' Raises rrr·e^(i·ttt) to the power nnn and adds (cc1, cc2), so z^n + c needs no complex type.
-    ''' qqq picks the part to return: 1 = x, 2 = y, 3 = modulus, 4 = angle. Any other qqq returns
+    ''' Raises r·e^(i·t) to the power n and adds (c1, c2), so z^n + c needs no complex type.
+    ''' part picks what to return: 1 = x, 2 = y, 3 = modulus, 4 = angle. Any other part returns
     ''' Nothing.
     ''' </summary>
-    Public Function FindNext(rrr As Single, ttt As Single, cc1 As Single, cc2 As Single, nnn As Single, qqq As Short)
+    Public Function FindNext(r As Single, t As Single, c1 As Single, c2 As Single, n As Single, part As Short)
         Dim x, y As Single
 
-        ttt = nnn * ttt
-        rrr = rrr ^ nnn
-        x = rrr * Math.Cos(ttt) + cc1
-        y = rrr * Math.Sin(ttt) + cc2
-        rrr = Math.Sqrt(x * x + y * y)
-        ' Atan2 of |y| and x gives 0..pi, also at and near the origin, where x / rrr would be 0 / 0
+        t = n * t
+        r = r ^ n
+        x = r * Math.Cos(t) + c1
+        y = r * Math.Sin(t) + c2
+        r = Math.Sqrt(x * x + y * y)
+        ' Atan2 of |y| and x gives 0..pi, also at and near the origin, where x / r would be 0 / 0
         ' or past 1. Negating it for y < 0 puts the angle in -pi..pi. For example, (0, -1) gives
         ' -pi/2.
-        ttt = Math.Atan2(Math.Abs(y), x)
-        If y < 0 Then ttt = -ttt
-        Select Case qqq
+        t = Math.Atan2(Math.Abs(y), x)
+        If y < 0 Then t = -t
+        Select Case part
             Case 1
                 Return x
             Case 2
                 Return y
             Case 3
-                Return rrr
+                Return r
             Case 4
-                Return ttt
+                Return t
         End Select
         Return Nothing
     End Function
 
     ''' <summary>
-    ''' Result always lies in 0..a2-1, because CShort rounds rather than truncates. For example, 7
-    ''' and 8 gives a3 = 1 and x = -1, which becomes 7. A zero a2 makes CShort overflow.
+    ''' Result always lies in 0..divisor-1, because CShort rounds rather than truncates. For example,
+    ''' 7 and 8 gives quotient = 1 and remainder = -1, which becomes 7. A zero divisor makes CShort
+    ''' overflow.
     ''' </summary>
-    Public Function FindRem(a1 As Short, a2 As Short)
-        Dim a3, x As Short
+    Public Function FindRem(number As Short, divisor As Short)
+        Dim quotient, remainder As Short
 
-        a3 = CShort(a1 / a2)
-        x = a1 - a3 * a2
-        If x < 0 Then x = a2 + x
-        Return x
+        quotient = CShort(number / divisor)
+        remainder = number - quotient * divisor
+        If remainder < 0 Then remainder = divisor + remainder
+        Return remainder
     End Function
 
     Public Sub PaletteSetup()
