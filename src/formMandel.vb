@@ -435,7 +435,6 @@ Public Class formMandel
         If zooming Then Exit Sub
         mouseisdown = False
         Dim X1, Y1 As Single
-        Dim X_1, Y_1 As String
         Dim img As Image = pbPlot.Image
 
         ''Prepare to write to screen
@@ -461,10 +460,8 @@ Public Class formMandel
 
         ''Get user's choice of c
         If enlarged = False Then
-            X_1 = e.X.ToString
-            Y_1 = e.Y.ToString
-            X1 = Val(X_1)
-            Y1 = Val(Y_1)
+            X1 = e.X
+            Y1 = e.Y
             ' Same mapping as FnXY; with the default range a click at (625, 500) gives c = 0 + 0i.
             value_x = xmin + X1 * (xmax - xmin) / 1000
             value_y = ymin + Y1 * (ymax - ymin) / 1000
@@ -734,14 +731,13 @@ Public Class formMandel
             TxtAnim1.Text = Str(NowIndex)
             TxtAnim2.Text = Str(inc)
             aborted = False
-            aborted = False
             My.Application.DoEvents()
             If aborted Then
                 butsEnable()
                 aborted = False
                 Exit Sub
             End If
-            System.Threading.Thread.Sleep(200)
+            Thread.Sleep(200)
         Loop
     End Sub
     ''' <summary>
@@ -762,8 +758,8 @@ Public Class formMandel
         myGrEn.DrawEllipse(myPenAx, 313, 187, 625, 625)
         ' A box from (0, -125) with side 1250 is centred on (625, 500) with radius 625 pixels,
         ' i.e. the circle of radius 2.
-        myGr.DrawEllipse(myPenAx, 0 + 0, -125 + 0 * 0, 1250, 1250)
-        myGrEn.DrawEllipse(myPenAx, 0 + 0, -125 + 0 * 0, 1250, 1250)
+        myGr.DrawEllipse(myPenAx, 0, -125, 1250, 1250)
+        myGrEn.DrawEllipse(myPenAx, 0, -125, 1250, 1250)
     End Sub
     Private Sub butReset_Click(sender As Object, e As EventArgs) Handles butReset.Click
         ClearScreen()
@@ -782,19 +778,19 @@ Public Class formMandel
         ' Ymax is always derived as Ymin plus the X width, so the region stays square like the
         ' 1000 by 1000 picture box. For -2, 1.2 and -1.6 this gives 1.6.
         ymax = Val(Combo_Ymin.Text) + Val(Combo_Xmax.Text) - Val(Combo_Xmin.Text)
-        Combo_Ymax.Text = FnAddZero(Str(Math.Round((ymax), 6)))
+        Combo_Ymax.Text = FnAddZero(Str(Math.Round(ymax, 6)))
         AxesUpdate()
     End Sub
     Private Sub Combo_Xmax_TextChanged(sender As Object, e As EventArgs) Handles Combo_Xmax.TextChanged
         Dim ymax As Single
         ymax = Val(Combo_Ymin.Text) + Val(Combo_Xmax.Text) - Val(Combo_Xmin.Text)
-        Combo_Ymax.Text = FnAddZero(Str(Math.Round((ymax), 6)))
+        Combo_Ymax.Text = FnAddZero(Str(Math.Round(ymax, 6)))
         AxesUpdate()
     End Sub
     Private Sub Combo_Ymin_TextChanged(sender As Object, e As EventArgs) Handles Combo_Ymin.TextChanged
         Dim ymax As Single
         ymax = Val(Combo_Ymin.Text) + Val(Combo_Xmax.Text) - Val(Combo_Xmin.Text)
-        Combo_Ymax.Text = FnAddZero(Str(Math.Round((ymax), 6)))
+        Combo_Ymax.Text = FnAddZero(Str(Math.Round(ymax, 6)))
         AxesUpdate()
     End Sub
     Private Sub but_help_Click(sender As Object, e As EventArgs) Handles but_help.Click

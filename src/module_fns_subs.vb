@@ -55,7 +55,7 @@ Module Module_fns_subs
                 MandelColour = Drawing.Color.White
             Else ' Else colour it according to its iteration count
                 ' FindRem with 8 uses only Palette(0) to Palette(7).
-                pal = CShort(FindRem(CShort(Count), PaletteIterLimit - 2))
+                pal = CShort(FindRem(Count, PaletteIterLimit - 2))
                 MandelColour = Palette(pal)
             End If
 
@@ -104,7 +104,7 @@ Module Module_fns_subs
         If count = iters Then
             Return System.Drawing.Color.White
         Else
-            pal = CShort(FindRem(CShort(count), Palette_iter_limit - 2))
+            pal = CShort(FindRem(count, Palette_iter_limit - 2))
             Return Palette(pal)
         End If
 
@@ -183,7 +183,7 @@ Module Module_fns_subs
             Return Drawing.Color.White
         Else
             ' Escaped points use only the three greys, Palette(0) to Palette(2).
-            pal = CShort(FindRem(CShort(count), 3))
+            pal = CShort(FindRem(count, 3))
 
             Return Palette(pal)
         End If
